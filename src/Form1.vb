@@ -41,10 +41,10 @@ Public Class Form1
         ' program. A missing file throws here from Load. Image.FromFile keeps the file open for as
         ' long as the image exists. All four boxes start with Lr0, and the two off-screen copies
         ' serve as the clean background for every frame.
-        picOnScreenH.Image = Image.FromFile("images\Lr0.png")
-        picOnScreenM.Image = Image.FromFile("images\Lr0.png")
-        picOffScreenH.Image = Image.FromFile("images\Lr0.png")
-        picOffScreenM.Image = Image.FromFile("images\Lr0.png")
+        picOnScreenH.Image = Image.FromFile("images/Lr0.png")
+        picOnScreenM.Image = Image.FromFile("images/Lr0.png")
+        picOffScreenH.Image = Image.FromFile("images/Lr0.png")
+        picOffScreenM.Image = Image.FromFile("images/Lr0.png")
         InitData1()
         ' The timer is enabled only after the off-screen images are set and Cnt is reset, because
         ' the first tick copies those images. The designer sets the interval to 180 ms.
@@ -96,7 +96,7 @@ Public Class Form1
         If 0 <= Cnt And Cnt <= 9 Then
             ' This reads the file again on every tick from 1 to 9. If the file is missing,
             ' Image.FromFile throws inside the Tick handler.
-            PictureBox1.Image = Image.FromFile("images\Lr1.png")
+            PictureBox1.Image = Image.FromFile("images/Lr1.png")
             '★★画像エリアの切り取り元として(0, 0)元座標から(324, 500)の位置を指定
             Dim rectCopy As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base001 As Point()
@@ -118,7 +118,7 @@ Public Class Form1
             ' PictureBox01 holds the page lying underneath on the right, and frames 11-19 draw it
             ' again without reloading. A load must stay in the first frame of its group, because
             ' later frames depend on it.
-            PictureBox01.Image = Image.FromFile("images\Lr3.png")
+            PictureBox01.Image = Image.FromFile("images/Lr3.png")
             Dim rectCopy001 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base003 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -186,7 +186,7 @@ Public Class Form1
 
             ' PictureBox2 holds the settled left page. Frames 13-29 draw it again without
             ' reloading.
-            PictureBox2.Image = Image.FromFile("images\Lr2.png")
+            PictureBox2.Image = Image.FromFile("images/Lr2.png")
             Dim rectCopy006 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base008 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -264,7 +264,7 @@ Public Class Form1
             ' The right-side images rotate here. The page that lay underneath (Lr3) moves to
             ' PictureBox1 to become the turning page, and the next page (Lr5) goes underneath. The
             ' same swap repeats at frames 30 and 40.
-            PictureBox01.Image = Image.FromFile("images\Lr5.png")
+            PictureBox01.Image = Image.FromFile("images/Lr5.png")
             Dim rectCopy As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -275,7 +275,7 @@ Public Class Form1
             base(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, base, rectCopy, GraphicsUnit.Pixel)
 
-            PictureBox1.Image = Image.FromFile("images\Lr3.png")
+            PictureBox1.Image = Image.FromFile("images/Lr3.png")
             Dim rectCopy1 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base1 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -345,7 +345,7 @@ Public Class Form1
 
             ' The arriving left page goes into PictureBox02 rather than PictureBox2. This keeps
             ' the settled page (Lr2) drawable beneath it through frame 29.
-            PictureBox02.Image = Image.FromFile("images\Lr4.png")
+            PictureBox02.Image = Image.FromFile("images/Lr4.png")
             Dim rectCopy006 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base008 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -417,7 +417,7 @@ Public Class Form1
             ' PictureBox2 takes over Lr4 here, before frame 32 replaces PictureBox02 with the next
             ' arriving page. Without this step, the settled left page would go back to the earlier
             ' image. Frames 40 and 50 do the same.
-            PictureBox2.Image = Image.FromFile("images\Lr4.png")
+            PictureBox2.Image = Image.FromFile("images/Lr4.png")
             Dim wkRect1014 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1014 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -428,7 +428,7 @@ Public Class Form1
             wkBase1014(2) = New Point(0, 500)
             g2.DrawImage(PictureBox2.Image, wkBase1014, wkRect1014, GraphicsUnit.Pixel)
 
-            PictureBox01.Image = Image.FromFile("images\Lr7.png")
+            PictureBox01.Image = Image.FromFile("images/Lr7.png")
             Dim wkRect1013 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1013 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -439,7 +439,7 @@ Public Class Form1
             wkBase1013(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase1013, wkRect1013, GraphicsUnit.Pixel)
 
-            PictureBox1.Image = Image.FromFile("images\Lr5.png")
+            PictureBox1.Image = Image.FromFile("images/Lr5.png")
             Dim wkRect1012 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1012 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -504,7 +504,7 @@ Public Class Form1
             wkBase1022(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase1022, wkRect1022, GraphicsUnit.Pixel)
 
-            PictureBox02.Image = Image.FromFile("images\Lr6.png")
+            PictureBox02.Image = Image.FromFile("images/Lr6.png")
             Dim wkRect1021 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1021 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -571,7 +571,7 @@ Public Class Form1
         End If
         If Cnt = 40 Then
 
-            PictureBox2.Image = Image.FromFile("images\Lr6.png")
+            PictureBox2.Image = Image.FromFile("images/Lr6.png")
             Dim wkRect10296 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase10296 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -582,7 +582,7 @@ Public Class Form1
             wkBase10296(2) = New Point(0, 500)
             g2.DrawImage(PictureBox2.Image, wkBase10296, wkRect10296, GraphicsUnit.Pixel)
 
-            PictureBox01.Image = Image.FromFile("images\Lr9.png")
+            PictureBox01.Image = Image.FromFile("images/Lr9.png")
             Dim wkRect01296 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase01296 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -593,7 +593,7 @@ Public Class Form1
             wkBase01296(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase01296, wkRect01296, GraphicsUnit.Pixel)
 
-            PictureBox1.Image = Image.FromFile("images\Lr7.png")
+            PictureBox1.Image = Image.FromFile("images/Lr7.png")
             Dim wkRect00296 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase00296 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -657,7 +657,7 @@ Public Class Form1
             wkBase9814(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase9814, wkRect9814, GraphicsUnit.Pixel)
 
-            PictureBox02.Image = Image.FromFile("images\Lr8.png")
+            PictureBox02.Image = Image.FromFile("images/Lr8.png")
             Dim wkRect9815 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase9815 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -723,7 +723,7 @@ Public Class Form1
         End If
         If Cnt = 50 Then
 
-            PictureBox2.Image = Image.FromFile("images\Lr8.png")
+            PictureBox2.Image = Image.FromFile("images/Lr8.png")
             Dim wkRect0033 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase0033 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -736,7 +736,7 @@ Public Class Form1
 
             ' Last turn. No page is drawn underneath, so the copied picOffScreenM image shows
             ' through on the right from here to frame 59.
-            PictureBox1.Image = Image.FromFile("images\Lr9.png")
+            PictureBox1.Image = Image.FromFile("images/Lr9.png")
             Dim wkRect00033 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase00033 As Point()
             '★★画像エリアをコピーされるエリアの指定
@@ -782,7 +782,7 @@ Public Class Form1
 
             ' Lr10 is the last page to land on the left. In frames 54-59 only the left page gets a
             ' drawn image.
-            PictureBox02.Image = Image.FromFile("images\Lr10.png")
+            PictureBox02.Image = Image.FromFile("images/Lr10.png")
             Dim wkRect00531 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase00531 As Point()
             '★★画像エリアをコピーされるエリアの指定
