@@ -7,8 +7,15 @@ Public Class ProgramTests
         Dim info As New ProcessStartInfo("mono", "RayBook01.exe") With {
             .UseShellExecute = False,
             .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        ' Mono sets no _NET_WM_PID, so the program's window is the one that was not there before.
+        Dim before = XDoTool("search --name RAY").Split()
         Dim program = Process.Start(info)
-        window = XDoTool("search --sync --onlyvisible --pid " & program.Id & " --name RAY")
+        Dim stopAt = DateTime.Now.AddSeconds(20)
+        Do
+            Threading.Thread.Sleep(200)
+            window = XDoTool("search --onlyvisible --name RAY").Split().Except(before).FirstOrDefault()
+        Loop While window Is Nothing AndAlso DateTime.Now < stopAt
+        Assert.NotNull(window)
         Return program
     End Function
 
