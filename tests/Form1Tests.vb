@@ -23,6 +23,7 @@ Public Class Form1Tests
                    Dim form As New RayBook01.Form1()
                    form.Show()
                    form.Timer1.Enabled = False
+                   Assert.Equal(0, form.Cnt)
                    AssertPages(form, "after Load", 162, 250, 0, 0)
                    Dim ticks = Sub(count As Integer)
                                    For i = 1 To count
@@ -99,6 +100,7 @@ Public Class Form1Tests
                                      AddHandler form.FormClosed, Sub() closed = True
                                      Application.Run(form)
                                      dismiss.Dispose()
+                                     Application.DoEvents()
                                  End Sub)
         second.IsBackground = True
         second.SetApartmentState(ApartmentState.STA)

@@ -15,6 +15,7 @@ Public Class ProgramTests
             Threading.Thread.Sleep(200)
             window = XDoTool("search --onlyvisible --name RAY").Split().Except(before).FirstOrDefault()
         Loop While window Is Nothing AndAlso DateTime.Now < stopAt
+        If window Is Nothing Then program.Kill()
         Assert.NotNull(window)
         Return program
     End Function

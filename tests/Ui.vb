@@ -40,10 +40,12 @@ Module Ui
                      Catch ex As Exception
                          failure = ex
                      Finally
+                         ' Lets a closed form's window leave the X server before the next test.
+                         System.Windows.Forms.Application.DoEvents()
                          done.Set()
                      End Try
                  End Sub)
-        done.Wait()
+        If Not done.Wait(60000) Then Throw New TimeoutException("The UI thread did not finish within a minute.")
         If failure IsNot Nothing Then Throw New Exception("On the UI thread: " & failure.Message, failure)
     End Sub
 
