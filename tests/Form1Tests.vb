@@ -80,6 +80,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SecondCopyShowsMessageAndCloses()
+        ' Once the first copy's thread has run anything, it holds "app476".
         Ui.Run(Sub()
                End Sub)
         Dim message As String = Nothing
