@@ -36,6 +36,7 @@ Public Class Form1
         If Not Mtx.WaitOne(0, False) Then
             MessageBox.Show("すでにアプリケーションRAY BOOKは起動しています")
             Me.Close()
+            Exit Sub
         End If
         ' Relative paths resolve against the current working directory, not the folder holding the
         ' program. A missing file throws here from Load. Image.FromFile keeps the file open for as
@@ -96,6 +97,7 @@ Public Class Form1
         If 0 <= Cnt And Cnt <= 9 Then
             ' This reads the file again on every tick from 1 to 9. If the file is missing,
             ' Image.FromFile throws inside the Tick handler.
+            PictureBox1.Image?.Dispose()
             PictureBox1.Image = Image.FromFile("images/Lr1.png")
             '★★画像エリアの切り取り元として(0, 0)元座標から(324, 500)の位置を指定
             Dim rectCopy As Rectangle = New Rectangle(0, 0, 324, 500)
@@ -118,6 +120,7 @@ Public Class Form1
             ' PictureBox01 holds the page lying underneath on the right, and frames 11-19 draw it
             ' again without reloading. A load must stay in the first frame of its group, because
             ' later frames depend on it.
+            PictureBox01.Image?.Dispose()
             PictureBox01.Image = Image.FromFile("images/Lr3.png")
             Dim rectCopy001 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base003 As Point()
@@ -186,6 +189,7 @@ Public Class Form1
 
             ' PictureBox2 holds the settled left page. Frames 13-29 draw it again without
             ' reloading.
+            PictureBox2.Image?.Dispose()
             PictureBox2.Image = Image.FromFile("images/Lr2.png")
             Dim rectCopy006 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base008 As Point()
@@ -264,6 +268,7 @@ Public Class Form1
             ' The right-side images rotate here. The page that lay underneath (Lr3) moves to
             ' PictureBox1 to become the turning page, and the next page (Lr5) goes underneath. The
             ' same swap repeats at frames 30 and 40.
+            PictureBox01.Image?.Dispose()
             PictureBox01.Image = Image.FromFile("images/Lr5.png")
             Dim rectCopy As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base As Point()
@@ -275,6 +280,7 @@ Public Class Form1
             base(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, base, rectCopy, GraphicsUnit.Pixel)
 
+            PictureBox1.Image?.Dispose()
             PictureBox1.Image = Image.FromFile("images/Lr3.png")
             Dim rectCopy1 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base1 As Point()
@@ -345,6 +351,7 @@ Public Class Form1
 
             ' The arriving left page goes into PictureBox02 rather than PictureBox2. This keeps
             ' the settled page (Lr2) drawable beneath it through frame 29.
+            PictureBox02.Image?.Dispose()
             PictureBox02.Image = Image.FromFile("images/Lr4.png")
             Dim rectCopy006 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim base008 As Point()
@@ -417,6 +424,7 @@ Public Class Form1
             ' PictureBox2 takes over Lr4 here, before frame 32 replaces PictureBox02 with the next
             ' arriving page. Without this step, the settled left page would go back to the earlier
             ' image. Frames 40 and 50 do the same.
+            PictureBox2.Image?.Dispose()
             PictureBox2.Image = Image.FromFile("images/Lr4.png")
             Dim wkRect1014 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1014 As Point()
@@ -428,6 +436,7 @@ Public Class Form1
             wkBase1014(2) = New Point(0, 500)
             g2.DrawImage(PictureBox2.Image, wkBase1014, wkRect1014, GraphicsUnit.Pixel)
 
+            PictureBox01.Image?.Dispose()
             PictureBox01.Image = Image.FromFile("images/Lr7.png")
             Dim wkRect1013 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1013 As Point()
@@ -439,6 +448,7 @@ Public Class Form1
             wkBase1013(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase1013, wkRect1013, GraphicsUnit.Pixel)
 
+            PictureBox1.Image?.Dispose()
             PictureBox1.Image = Image.FromFile("images/Lr5.png")
             Dim wkRect1012 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1012 As Point()
@@ -504,6 +514,7 @@ Public Class Form1
             wkBase1022(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase1022, wkRect1022, GraphicsUnit.Pixel)
 
+            PictureBox02.Image?.Dispose()
             PictureBox02.Image = Image.FromFile("images/Lr6.png")
             Dim wkRect1021 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase1021 As Point()
@@ -571,6 +582,7 @@ Public Class Form1
         End If
         If Cnt = 40 Then
 
+            PictureBox2.Image?.Dispose()
             PictureBox2.Image = Image.FromFile("images/Lr6.png")
             Dim wkRect10296 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase10296 As Point()
@@ -582,6 +594,7 @@ Public Class Form1
             wkBase10296(2) = New Point(0, 500)
             g2.DrawImage(PictureBox2.Image, wkBase10296, wkRect10296, GraphicsUnit.Pixel)
 
+            PictureBox01.Image?.Dispose()
             PictureBox01.Image = Image.FromFile("images/Lr9.png")
             Dim wkRect01296 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase01296 As Point()
@@ -593,6 +606,7 @@ Public Class Form1
             wkBase01296(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase01296, wkRect01296, GraphicsUnit.Pixel)
 
+            PictureBox1.Image?.Dispose()
             PictureBox1.Image = Image.FromFile("images/Lr7.png")
             Dim wkRect00296 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase00296 As Point()
@@ -657,6 +671,7 @@ Public Class Form1
             wkBase9814(2) = New Point(0, 500)
             g.DrawImage(PictureBox01.Image, wkBase9814, wkRect9814, GraphicsUnit.Pixel)
 
+            PictureBox02.Image?.Dispose()
             PictureBox02.Image = Image.FromFile("images/Lr8.png")
             Dim wkRect9815 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase9815 As Point()
@@ -723,6 +738,7 @@ Public Class Form1
         End If
         If Cnt = 50 Then
 
+            PictureBox2.Image?.Dispose()
             PictureBox2.Image = Image.FromFile("images/Lr8.png")
             Dim wkRect0033 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase0033 As Point()
@@ -736,6 +752,7 @@ Public Class Form1
 
             ' Last turn. No page is drawn underneath, so the copied picOffScreenM image shows
             ' through on the right from here to frame 59.
+            PictureBox1.Image?.Dispose()
             PictureBox1.Image = Image.FromFile("images/Lr9.png")
             Dim wkRect00033 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase00033 As Point()
@@ -782,6 +799,7 @@ Public Class Form1
 
             ' Lr10 is the last page to land on the left. In frames 54-59 only the left page gets a
             ' drawn image.
+            PictureBox02.Image?.Dispose()
             PictureBox02.Image = Image.FromFile("images/Lr10.png")
             Dim wkRect00531 As Rectangle = New Rectangle(0, 0, 324, 500)
             Dim wkBase00531 As Point()
@@ -833,9 +851,18 @@ Public Class Form1
         ' 10.62 s. A frame numbered above 59 is never drawn unless this bound is raised.
         If Cnt >= 59 Then Cnt = 0
         ' Assigning the finished bitmaps at the end shows each page in one step, never half drawn.
-        ' A new bitmap is made on every tick, and g and g2 are created on every tick as well.
+        ' A new bitmap is made on every tick, and g and g2 are created on every tick as well, so
+        ' they and the bitmaps shown until now are disposed here.
+        g.Dispose()
+        g2.Dispose()
+        bmpBackup.Dispose()
+        bmpBackup2.Dispose()
+        Dim shownM As Image = picOnScreenM.Image
+        Dim shownH As Image = picOnScreenH.Image
         picOnScreenM.Image = bmpBack
         picOnScreenH.Image = bmpBack2
+        shownM.Dispose()
+        shownH.Dispose()
     End Sub
 
     ''' <summary>
@@ -848,9 +875,9 @@ Public Class Form1
     Private Sub Form1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseClick
     End Sub
     ''' <summary>
-    ''' This handler and all seven below are wired to picOnScreenH.Click, whatever their names say.
-    ''' A click on the left page runs all eight of them, and a click on the right page runs none of
-    ''' them.
+    ''' This handler and six of the seven below are wired to picOnScreenH.Click, whatever their
+    ''' names say, and picOnScreenM_Click to picOnScreenM.Click. A click on either page closes the
+    ''' form.
     ''' </summary>
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picOnScreenH.Click
         Timer1.Enabled = False
@@ -868,7 +895,7 @@ Public Class Form1
         Timer1.Enabled = False
         Me.Close()
     End Sub
-    Private Sub picOnScreenM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picOnScreenH.Click
+    Private Sub picOnScreenM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picOnScreenM.Click
         Timer1.Enabled = False
         Me.Close()
     End Sub

@@ -30,8 +30,12 @@ Public Class Form1Tests
                                        form.DisplayImage1()
                                    Next
                                End Sub
+                   Dim shown = {form.picOnScreenH.Image, form.picOnScreenM.Image}
                    ticks(1)
                    AssertPages(form, "frame 1", 162, 250, 0, 1)
+                   For Each page In shown
+                       Assert.Throws(Of ArgumentException)(Function() page.Width)
+                   Next
                    ticks(9)
                    AssertPages(form, "frame 10, lifting page", 20, 250, 0, 1)
                    AssertPages(form, "frame 10, page beneath", 310, 250, 0, 3)
@@ -61,18 +65,12 @@ Public Class Form1Tests
                    Dim form As New RayBook01.Form1()
                    form.Show()
                    Application.DoEvents()
-                   XDoTool("mousemove --sync --window " & form.picOnScreenM.Handle.ToString() & " 100 100 click 1")
-                   Dim wait = Sub(seconds As Integer)
-                                  Dim stopAt = DateTime.Now.AddSeconds(seconds)
-                                  While Not form.IsDisposed AndAlso DateTime.Now < stopAt
-                                      Application.DoEvents()
-                                      Thread.Sleep(20)
-                                  End While
-                              End Sub
-                   wait(2)
-                   Assert.False(form.IsDisposed, "a click on the right page closed the window")
                    XDoTool("mousemove --sync --window " & form.picOnScreenH.Handle.ToString() & " 100 100 click 1")
-                   wait(10)
+                   Dim stopAt = DateTime.Now.AddSeconds(10)
+                   While Not form.IsDisposed AndAlso DateTime.Now < stopAt
+                       Application.DoEvents()
+                       Thread.Sleep(20)
+                   End While
                    Assert.True(form.IsDisposed, "a click on the left page left the window open")
                    Assert.False(form.Timer1.Enabled)
                End Sub)
