@@ -52,10 +52,7 @@ Public Class Form1
         Timer1.Enabled = True
     End Sub
     Private Sub Form1_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim KeyCode As Integer = eventArgs.KeyCode
-        Dim Shift As Integer = eventArgs.KeyData \ &H10000
-
-        Select Case KeyCode
+        Select Case eventArgs.KeyCode
             Case System.Windows.Forms.Keys.Escape
                 ' The timer is stopped before closing, so no tick can draw into a form that is
                 ' being torn down.
