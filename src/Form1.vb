@@ -89,7 +89,7 @@ Public Class Form1
 
         ' Cnt is incremented before any test, so the first tick after Load or InitData1 draws
         ' frame 1.
-        Cnt = (Cnt + 1)
+        Cnt += 1
         '0 start 00page
         If 0 <= Cnt And Cnt <= 9 Then
             ' This reads the file again on every tick from 1 to 9. If the file is missing,
